@@ -77,7 +77,7 @@ namespace Mono.WebKit
             if (LoadCommited != null) LoadCommited(this, new LoadCommitedEventArgs(url));
             if (LoadFinished != null) LoadFinished(this, new LoadFinishedEventArgs(url));
             // Mono's control reads the title only through its Document, and leaves these two events to the engine.
-            HtmlDocument unused = ((System.Windows.Forms.WebBrowser) control).Document;
+            _ = ((System.Windows.Forms.WebBrowser) control).Document;
             Raise("OnDocumentTitleChanged");
             Raise("OnCanGoBackChanged");
             Match popup = Regex.Match(html, @"window\.open\(\s*['""]([^'""]*)['""]");
